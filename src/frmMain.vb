@@ -39,7 +39,6 @@ Public Class frmMain
         Next
         reg.CreateSubKey("ObdaTraPlayer")
         ra = reg.OpenSubKey("ObdaTraPlayer", True)
-        ra.GetAccessControl()
         ra.CreateSubKey("DefaultIcon")
         ra.CreateSubKey("Shell\Open\Command")
         rICon = ra.OpenSubKey("DefaultIcon", True)
