@@ -1,7 +1,3 @@
-Imports Microsoft.Win32
-Imports Xunit
-Imports 文件关联创建器
-
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ' Runs against Mono's registry: MONO_REGISTRY_PATH must name a throw-away folder.
