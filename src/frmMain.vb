@@ -48,9 +48,9 @@ Public Class frmMain
         rICon.SetValue("", My.Computer.FileSystem.GetFileInfo(Me.txtFileAddress.Text).DirectoryName & "\FileIcon.ico", Microsoft.Win32.RegistryValueKind.String)
         rICon.Close()
         rShell.SetValue("", "打开(&O)", Microsoft.Win32.RegistryValueKind.String)
-        ' Quotes keep a path with spaces as one argument, and the shell replaces %1 with the
-        ' opened file.
-        rShell.OpenSubKey("Command", True).SetValue("", """" & Me.txtFileAddress.Text & """" & " %1", Microsoft.Win32.RegistryValueKind.String)
+        ' Quotes keep the player's path and the opened file (%1, replaced by the shell) each as
+        ' one argument when they hold spaces.
+        rShell.OpenSubKey("Command", True).SetValue("", """" & Me.txtFileAddress.Text & """" & " ""%1""", Microsoft.Win32.RegistryValueKind.String)
         rShell.Close()
         ra.Close()
         reg.Close()

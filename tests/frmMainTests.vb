@@ -59,7 +59,7 @@ Public Class frmMainTests
         Next
         Assert.Equal("/opt/播放器\FileIcon.ico", Read("ObdaTraPlayer\DefaultIcon"))
         Assert.Equal("打开(&O)", Read("ObdaTraPlayer\Shell\Open"))
-        Assert.Equal("""/opt/播放器/音频播放器.exe"" %1", Read("ObdaTraPlayer\Shell\Open\Command"))
+        Assert.Equal("""/opt/播放器/音频播放器.exe"" ""%1""", Read("ObdaTraPlayer\Shell\Open\Command"))
         Assert.False(form.IsDisposed)
         form.Close()
     End Sub
@@ -70,7 +70,7 @@ Public Class frmMainTests
         Tick(".mp3", True)
         Click("cmdOK")
         Assert.Equal("ObdaTraPlayer", Read(".mp3"))
-        Assert.Equal("""" & programFolder & "\音频播放器.exe"" %1", Read("ObdaTraPlayer\Shell\Open\Command"))
+        Assert.Equal("""" & programFolder & "\音频播放器.exe"" ""%1""", Read("ObdaTraPlayer\Shell\Open\Command"))
         Assert.True(form.IsDisposed)
     End Sub
 
