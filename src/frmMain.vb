@@ -17,6 +17,7 @@ Public Class frmMain
                     ' ticked only when that extension already opens with this player.
                     If UCase(a.GetValue("")) = UCase("ObdaTraPlayer") Then Me.lstFileFilter.SetItemChecked(index, True)
                 End If
+                a.Close()
             End If
         Next
         reg.Close()
@@ -25,11 +26,11 @@ Public Class frmMain
     End Sub
 
     Private Sub cmdApply_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdApply.Click
-        Dim reg As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.ClassesRoot, rICon As Microsoft.Win32.RegistryKey, rShell As Microsoft.Win32.RegistryKey, ra As Microsoft.Win32.RegistryKey
+        Dim reg As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.ClassesRoot, rICon As Microsoft.Win32.RegistryKey, rShell As Microsoft.Win32.RegistryKey, rCommand As Microsoft.Win32.RegistryKey, ra As Microsoft.Win32.RegistryKey
         ' Unchecked extensions are left as they are, so unticking one does not remove an existing
         ' association.
         For Each s As String In Me.lstFileFilter.CheckedItems
-            reg.CreateSubKey(s)
+            reg.CreateSubKey(s).Close()
             ra = reg.OpenSubKey(s, True)
             ' The default value names the ProgID key created below, which ties the extension to
             ' it.
@@ -37,10 +38,10 @@ Public Class frmMain
             ra.Close()
 
         Next
-        reg.CreateSubKey("ObdaTraPlayer")
+        reg.CreateSubKey("ObdaTraPlayer").Close()
         ra = reg.OpenSubKey("ObdaTraPlayer", True)
-        ra.CreateSubKey("DefaultIcon")
-        ra.CreateSubKey("Shell\Open\Command")
+        ra.CreateSubKey("DefaultIcon").Close()
+        ra.CreateSubKey("Shell\Open\Command").Close()
         rICon = ra.OpenSubKey("DefaultIcon", True)
         rShell = ra.OpenSubKey("Shell\Open", True)
 
@@ -50,7 +51,9 @@ Public Class frmMain
         rShell.SetValue("", "打开(&O)", Microsoft.Win32.RegistryValueKind.String)
         ' Quotes keep the player's path and the opened file (%1, replaced by the shell) each as
         ' one argument when they hold spaces.
-        rShell.OpenSubKey("Command", True).SetValue("", """" & Me.txtFileAddress.Text & """" & " ""%1""", Microsoft.Win32.RegistryValueKind.String)
+        rCommand = rShell.OpenSubKey("Command", True)
+        rCommand.SetValue("", """" & Me.txtFileAddress.Text & """" & " ""%1""", Microsoft.Win32.RegistryValueKind.String)
+        rCommand.Close()
         rShell.Close()
         ra.Close()
         reg.Close()
