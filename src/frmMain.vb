@@ -27,6 +27,11 @@ Public Class frmMain
 
     Private Sub cmdApply_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdApply.Click
         Dim reg As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.ClassesRoot, rICon As Microsoft.Win32.RegistryKey, rShell As Microsoft.Win32.RegistryKey, rCommand As Microsoft.Win32.RegistryKey, ra As Microsoft.Win32.RegistryKey
+        ' The icon's folder is taken from the player's path, so without one nothing is written.
+        If Me.txtFileAddress.Text = "" Then
+            MsgBox("请先选择播放器。", MsgBoxStyle.Exclamation)
+            Exit Sub
+        End If
         ' Unchecked extensions are left as they are, so unticking one does not remove an existing
         ' association.
         For Each s As String In Me.lstFileFilter.CheckedItems
