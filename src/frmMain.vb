@@ -2,12 +2,12 @@ Public Class frmMain
 
     Private Sub frmMain_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim reg As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.ClassesRoot
-        Dim s As String, index As Integer, a As Microsoft.Win32.RegistryKey
+        Dim s As String, index As Integer, rExtension As Microsoft.Win32.RegistryKey
         For Each s In reg.GetSubKeyNames
             Application.DoEvents()
             ' Only keys starting with a dot are file extensions.
             If s Like ".*" Then
-                a = reg.OpenSubKey(s)
+                rExtension = reg.OpenSubKey(s)
                 For index = 0 To Me.lstFileFilter.Items.Count - 1
                     If Me.lstFileFilter.Items.Item(index) = s Then Exit For
                 Next
@@ -15,9 +15,9 @@ Public Class frmMain
                 If index < Me.lstFileFilter.Items.Count Then
                     ' Matches the ProgID written by cmdApply_Click, ignoring case, so a box is
                     ' ticked only when that extension already opens with this player.
-                    If UCase(a.GetValue("")) = UCase("ObdaTraPlayer") Then Me.lstFileFilter.SetItemChecked(index, True)
+                    If UCase(rExtension.GetValue("")) = UCase("ObdaTraPlayer") Then Me.lstFileFilter.SetItemChecked(index, True)
                 End If
-                a.Close()
+                rExtension.Close()
             End If
         Next
         reg.Close()
@@ -26,7 +26,7 @@ Public Class frmMain
     End Sub
 
     Private Sub cmdApply_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdApply.Click
-        Dim reg As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.ClassesRoot, rICon As Microsoft.Win32.RegistryKey, rShell As Microsoft.Win32.RegistryKey, rCommand As Microsoft.Win32.RegistryKey, ra As Microsoft.Win32.RegistryKey
+        Dim reg As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.ClassesRoot, rIcon As Microsoft.Win32.RegistryKey, rShell As Microsoft.Win32.RegistryKey, rCommand As Microsoft.Win32.RegistryKey, ra As Microsoft.Win32.RegistryKey
         ' The icon's folder is taken from the player's path, so without one nothing is written.
         If Me.txtFileAddress.Text = "" Then
             MsgBox("请先选择播放器。", MsgBoxStyle.Exclamation)
@@ -47,12 +47,12 @@ Public Class frmMain
         ra = reg.OpenSubKey("ObdaTraPlayer", True)
         ra.CreateSubKey("DefaultIcon").Close()
         ra.CreateSubKey("Shell\Open\Command").Close()
-        rICon = ra.OpenSubKey("DefaultIcon", True)
+        rIcon = ra.OpenSubKey("DefaultIcon", True)
         rShell = ra.OpenSubKey("Shell\Open", True)
 
         ' The icon is expected beside the chosen executable.
-        rICon.SetValue("", My.Computer.FileSystem.GetFileInfo(Me.txtFileAddress.Text).DirectoryName & "\FileIcon.ico", Microsoft.Win32.RegistryValueKind.String)
-        rICon.Close()
+        rIcon.SetValue("", My.Computer.FileSystem.GetFileInfo(Me.txtFileAddress.Text).DirectoryName & "\FileIcon.ico", Microsoft.Win32.RegistryValueKind.String)
+        rIcon.Close()
         rShell.SetValue("", "打开(&O)", Microsoft.Win32.RegistryValueKind.String)
         ' Quotes keep the player's path and the opened file (%1, replaced by the shell) each as
         ' one argument when they hold spaces.
